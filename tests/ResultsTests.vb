@@ -1,0 +1,40 @@
+Imports Mono.Data.Sqlite
+
+Public Class ResultsTests
+    Inherits Screens
+
+    ''' <summary>
+    ''' The rows of one table in the srDB.accdb that the results screens write to.
+    ''' </summary>
+    Friend Shared Function Rows(table As String) As DataRowCollection
+        Dim data As New DataTable
+        Using c As New SqliteConnection("Data Source=" & IO.Path.Combine(db.FolderName, "srDB.accdb"))
+            c.Open()
+            Call New SqliteDataAdapter("SELECT * FROM " & table, c).Fill(data)
+        End Using
+        Return data.Rows
+    End Function
+
+    <Theory>
+    <InlineData("colorstroop_end", "colorstroopdata", "cstID")>
+    <InlineData("directionstroop1_end", "directionstroopdata1", "cst1ID")>
+    <InlineData("directionstroop2_end", "directionstroopdata2", "cst2ID")>
+    <InlineData("directionstroop3_end", "directionstroopdata3", "cst3ID")>
+    Public Sub ResultsScreenSavesTheRun(screen As String, table As String, prefix As String)
+        ' Under the test host, Application.StartupPath is the host's folder; the program and its
+        ' srDB.accdb are in the tests' own.
+        db.FolderName = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c)
+        Dim saved = Rows(table).Count
+        db.Ttime = 12 : db.Ktime = 45 : db.Gtotal = 3 : db.red = 2 : db.blue = 1 : db.UID = "tester"
+        Dim started = Date.Now.AddSeconds(-1)
+
+        Show(screen)
+
+        Dim after = Rows(table)
+        Assert.Equal(saved + 1, after.Count)
+        Dim row = after(saved)
+        Assert.Equal({prefix & (saved + 1), "tester", "12.45", "3"}, row.ItemArray.Take(4))
+        Assert.InRange(CDate(row(4)), started, Date.Now)
+        If row.ItemArray.Length > 5 Then Assert.Equal({"2", "1"}, row.ItemArray.Skip(5))
+    End Sub
+End Class
