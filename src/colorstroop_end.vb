@@ -34,8 +34,8 @@ Public Class colorstroop_end
         cstID = "cstID"
 
         ' This hidden label builds the stored time from two integers joined by a dot: Ttime 12 and
-        ' Ktime 5 give "12.5".
-        Label99.Text = db.Ttime & "." & db.Ktime
+        ' Ktime 5 give "12.05".
+        Label99.Text = db.Ttime & "." & Format(db.Ktime, "00")
 
         'データセットを作成
         dSet = New DataSet("tblUsers")

@@ -101,7 +101,7 @@ Public Class directionstroop1
     Private h(3) As Integer
 
     Private Sub gtime_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles gtime.Click
-        directionstroop2_end.Show()
+        directionstroop1_end.Show()
         Me.Close()
     End Sub
 
@@ -142,7 +142,7 @@ Public Class directionstroop1
             Ktime = 0
         End If
 
-        directionstroop1_end.gtime.Text = Ttime & "." & Ktime & "秒"
+        directionstroop1_end.gtime.Text = Ttime & "." & Format(Ktime, "00") & "秒"
         gtime.Text = Ttime & "秒"
 
     End Sub

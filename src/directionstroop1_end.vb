@@ -34,7 +34,7 @@ Public Class directionstroop1_end
         cstID = "cst1ID"
 
         'テスト1ラベル
-        Label99.Text = db.Ttime & "." & db.Ktime
+        Label99.Text = db.Ttime & "." & Format(db.Ktime, "00")
 
         Dim ds As DataSet = New DataSet("tblUsers")
         Dim sel As String
@@ -77,7 +77,7 @@ Public Class directionstroop1_end
         cm.CommandText = "INSERT INTO directionstroopdata1 VALUES(?, ?, ?, ?, ?, ?, ?)"
         cm.Parameters.AddWithValue("@p1", cstID & m)
         cm.Parameters.AddWithValue("@p2", CStr(db.UID))
-        ' Holds the two time parts joined by a dot, so 12 and 5 give "12.5".
+        ' Holds the two time parts joined by a dot, so 12 and 5 give "12.05".
         cm.Parameters.AddWithValue("@p3", Label99.Text)
         cm.Parameters.AddWithValue("@p4", CStr(db.Gtotal))
         ' CStr formats the timestamp with the current culture's date settings.

@@ -123,7 +123,7 @@ Public Class directionstroop2
         End If
         ' The end screen's label is updated every tick, so it already holds the final time when
         ' shown.
-        directionstroop2_end.gtime.Text = db.Ttime & "." & db.Ktime & "秒"
+        directionstroop2_end.gtime.Text = db.Ttime & "." & Format(db.Ktime, "00") & "秒"
         gtime.Text = db.Ttime & "秒"
     End Sub
 
@@ -166,7 +166,7 @@ Public Class directionstroop2
                     If tam(v).Visible Then
                         If tam(v).TabIndex = o + v Then
                             tam(v).Visible = False
-                            red -= 1
+                            blue -= 1
                             s1 = 0
                             v += 1
                         End If
@@ -222,7 +222,7 @@ Public Class directionstroop2
                     If tam(v).Visible Then
                         If tam(v).TabIndex = o + v Then
                             tam(v).Visible = False
-                            red -= 1
+                            blue -= 1
                             s1 = 0
                             v += 1
                         End If
@@ -275,7 +275,7 @@ Public Class directionstroop2
                     If tam(v).Visible Then
                         If tam(v).TabIndex = o + v Then
                             tam(v).Visible = False
-                            red -= 1
+                            blue -= 1
                             s1 = 0
                             v += 1
                         End If
@@ -328,7 +328,7 @@ Public Class directionstroop2
                     If tam(v).Visible Then
                         If tam(v).TabIndex = o + v Then
                             tam(v).Visible = False
-                            red -= 1
+                            blue -= 1
                             s1 = 0
                             v += 1
                         End If

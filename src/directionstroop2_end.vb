@@ -29,7 +29,7 @@ Public Class directionstroop2_end
         Me.BackColor = Color.White
         cstID = "cst2ID"
         ' The hidden label holds the value saved in the third column.
-        Me.Label99.Text = Ttime & "." & Ktime
+        Me.Label99.Text = Ttime & "." & Format(Ktime, "00")
         Dim ds As New DataSet("tblUsers")
         Dim sql As String = "SELECT * FROM directionstroopdata2"
         cn = New OleDbConnection()

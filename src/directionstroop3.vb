@@ -161,7 +161,7 @@ Public Class directionstroop3
         End If
         ' Keeps the results screen's label current, so it holds the final time whenever that
         ' screen opens.
-        directionstroop3_end.gtime.Text = Ttime & "." & Ktime & "秒"
+        directionstroop3_end.gtime.Text = Ttime & "." & Format(Ktime, "00") & "秒"
         gtime.Text = Ttime & "秒"
     End Sub
 
@@ -214,7 +214,7 @@ Public Class directionstroop3
                     If tam(v).Visible = True Then
                         If tam(v).TabIndex = o + v Then
                             tam(v).Visible = False
-                            red = red - 1
+                            blue = blue - 1
                             s1 = 0
                             v = v + 1
                         End If
@@ -281,7 +281,7 @@ Public Class directionstroop3
                     If tam(v).Visible = True Then
                         If tam(v).TabIndex = o + v Then
                             tam(v).Visible = False
-                            red = red - 1
+                            blue = blue - 1
                             s1 = 0
                             v = v + 1
                         End If
@@ -345,7 +345,7 @@ Public Class directionstroop3
                     If tam(v).Visible = True Then
                         If tam(v).TabIndex = o + v Then
                             tam(v).Visible = False
-                            red = red - 1
+                            blue = blue - 1
                             s1 = 0
                             v = v + 1
                         End If
@@ -409,7 +409,7 @@ Public Class directionstroop3
                     If tam(v).Visible = True Then
                         If tam(v).TabIndex = o + v Then
                             tam(v).Visible = False
-                            red = red - 1
+                            blue = blue - 1
                             s1 = 0
                             v = v + 1
                         End If

@@ -24,8 +24,8 @@ Public Class directionstroop3_end
         Me.Top = 0
         Me.BackColor = Color.White
         cstID = "cst3ID"
-        ' Hidden label holds the time to save, e.g. Ttime 12 and Ktime 5 give "12.5".
-        Label99.Text = db.Ttime & "." & db.Ktime
+        ' Hidden label holds the time to save, e.g. Ttime 12 and Ktime 5 give "12.05".
+        Label99.Text = db.Ttime & "." & Format(db.Ktime, "00")
 
         Dim ds As New DataSet("tblUsers")
         Dim sSql As String = "SELECT * FROM directionstroopdata3"

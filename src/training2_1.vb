@@ -86,7 +86,7 @@ Public Class training2_1
         tam(0).Visible = False
     End Sub
     Private Sub gtime_Click(sender As Object, e As EventArgs) Handles gtime.Click
-        directionstroop2_end.Show()
+        training2.Show()
         Me.Close()
     End Sub
 

@@ -21,11 +21,8 @@ Public Class ResultsTests
     <InlineData("directionstroop2_end", "directionstroopdata2", "cst2ID")>
     <InlineData("directionstroop3_end", "directionstroopdata3", "cst3ID")>
     Public Sub ResultsScreenSavesTheRun(screen As String, table As String, prefix As String)
-        ' Under the test host, Application.StartupPath is the host's folder; the program and its
-        ' srDB.accdb are in the tests' own.
-        db.FolderName = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c)
         Dim saved = Rows(table).Count
-        db.Ttime = 12 : db.Ktime = 45 : db.Gtotal = 3 : db.red = 2 : db.blue = 1 : db.UID = "tester"
+        db.Ttime = 12 : db.Ktime = 5 : db.Gtotal = 3 : db.red = 2 : db.blue = 1 : db.UID = "tester"
         Dim started = Date.Now.AddSeconds(-1)
 
         Show(screen)
@@ -33,7 +30,7 @@ Public Class ResultsTests
         Dim after = Rows(table)
         Assert.Equal(saved + 1, after.Count)
         Dim row = after(saved)
-        Assert.Equal({prefix & (saved + 1), "tester", "12.45", "3"}, row.ItemArray.Take(4))
+        Assert.Equal({prefix & (saved + 1), "tester", "12.05", "3"}, row.ItemArray.Take(4))
         Assert.InRange(CDate(row(4)), started, Date.Now)
         If row.ItemArray.Length > 5 Then Assert.Equal({"2", "1"}, row.ItemArray.Skip(5))
     End Sub

@@ -9,6 +9,12 @@ Imports System.Reflection
 Public MustInherit Class Screens
     Implements IDisposable
 
+    ' Under the test host, Application.StartupPath is the host's folder; the program and its
+    ' srDB.accdb are in the tests' own.
+    Public Sub New()
+        db.FolderName = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c)
+    End Sub
+
     Protected Shared Function Show(name As String) As Form
         Dim f As Form = Activator.CreateInstance(GetType(title).Assembly.GetType("脳トレーニングアプリケーション." & name))
         f.Show()
@@ -17,7 +23,6 @@ Public MustInherit Class Screens
 
     Protected Shared Sub Click(c As Control)
         GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
-        Application.DoEvents()
     End Sub
 
     Protected Shared Sub ClickLabel(f As Form, text As String)
