@@ -2,7 +2,6 @@
 ' members the results screens call and hands the work on to SQLite (Mono.Data.Sqlite): the file
 ' that Data Source names is opened as an SQLite database, the SQL runs as it is given, and the
 ' parameters bind to its ? markers by position, as OLE DB binds them, whatever their names.
-Imports System.Collections.Generic
 Imports System.Data.Common
 Imports Mono.Data.Sqlite
 
