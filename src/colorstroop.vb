@@ -104,17 +104,18 @@ Public Class colorstroop
 
     End Sub
 
+    ' Starts with the screen, as its Timer does.
+    Dim clock As Diagnostics.Stopwatch = Diagnostics.Stopwatch.StartNew()
+
     ''' <summary>
-    ''' Timer fires every 10 ms, so Ktime counts hundredths and rolls into Ttime at 100. For
-    ''' example, 250 ticks leave Ttime 2 and Ktime 50, shown as "2.50秒".
+    ''' Reads the time from clock, as the Timer's 10 ms ticks come late: 2.5 seconds give Ttime 2
+    ''' and Ktime 50, shown as "2.50秒".
     ''' </summary>
     Private Sub Timer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer.Tick
         'タイマー時間を秒表示
-        db.Ktime = db.Ktime + 1
-        If (db.Ktime = 100) Then
-            db.Ttime = db.Ttime + 1
-            db.Ktime = 0
-        End If
+        Dim ms As Long = clock.ElapsedMilliseconds
+        db.Ttime = ms \ 1000
+        db.Ktime = ms \ 10 Mod 100
 
         ' The end form's label is refreshed on every tick, so it already holds the final time when
         ' it is shown.

@@ -82,7 +82,11 @@ Public Class colorstroop_end
         cmd.Parameters.AddWithValue("@p5", CStr(sysDate))
 
         '実行
-        cmd.ExecuteNonQuery()
+        Try
+            cmd.ExecuteNonQuery()
+        Finally
+            cn.Close()
+        End Try
 
     End Sub
 

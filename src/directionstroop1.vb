@@ -131,16 +131,16 @@ Public Class directionstroop1
         Next
     End Sub
 
+    ' Starts with the screen, as its Timer does.
+    Private clock As Diagnostics.Stopwatch = Diagnostics.Stopwatch.StartNew()
+
     Private Sub Timer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer.Tick
 
-        ' The interval is 10 ms, so Ktime counts hundredths of a second and rolls into Ttime every
-        ' 100 ticks.
-        Ktime += 1
-
-        If Ktime = 100 Then
-            Ttime += 1
-            Ktime = 0
-        End If
+        ' The 10 ms ticks come late, so the time is read from clock: Ttime whole seconds and Ktime
+        ' hundredths.
+        Dim ms As Long = clock.ElapsedMilliseconds
+        Ttime = ms \ 1000
+        Ktime = ms \ 10 Mod 100
 
         directionstroop1_end.gtime.Text = Ttime & "." & Format(Ktime, "00") & "秒"
         gtime.Text = Ttime & "秒"

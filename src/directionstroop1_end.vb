@@ -85,7 +85,11 @@ Public Class directionstroop1_end
         cm.Parameters.AddWithValue("@p6", CStr(db.red))
         cm.Parameters.AddWithValue("@p7", CStr(db.blue))
 
-        cm.ExecuteNonQuery()
+        Try
+            cm.ExecuteNonQuery()
+        Finally
+            cn.Close()
+        End Try
 
     End Sub
 

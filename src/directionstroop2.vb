@@ -113,14 +113,15 @@ Public Class directionstroop2
     End Sub
 
 
+    ' Starts with the screen, as its Timer does.
+    Private clock As Diagnostics.Stopwatch = Diagnostics.Stopwatch.StartNew()
+
     Private Sub Timer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer.Tick
-        ' The timer interval is 10 ms, so Ktime counts hundredths. At 100 it rolls over into one
-        ' more second of Ttime.
-        db.Ktime += 1
-        If db.Ktime = 100 Then
-            db.Ttime += 1
-            db.Ktime = 0
-        End If
+        ' The 10 ms ticks come late, so the time is read from clock: Ttime whole seconds and Ktime
+        ' hundredths.
+        Dim ms As Long = clock.ElapsedMilliseconds
+        db.Ttime = ms \ 1000
+        db.Ktime = ms \ 10 Mod 100
         ' The end screen's label is updated every tick, so it already holds the final time when
         ' shown.
         directionstroop2_end.gtime.Text = db.Ttime & "." & Format(db.Ktime, "00") & "秒"

@@ -59,7 +59,11 @@ Public Class directionstroop2_end
         oc.Parameters.AddWithValue("@p5", CStr(nowTime))
         oc.Parameters.AddWithValue("@p6", CStr(red))
         oc.Parameters.AddWithValue("@p7", CStr(blue))
-        oc.ExecuteNonQuery()
+        Try
+            oc.ExecuteNonQuery()
+        Finally
+            cn.Close()
+        End Try
     End Sub
     Private Sub Label1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label1.Click
         title.Show()

@@ -148,17 +148,17 @@ Public Class directionstroop3
         Next i
     End Sub
 
+    ' Starts with the screen, as its Timer does.
+    Dim clock As Diagnostics.Stopwatch = Diagnostics.Stopwatch.StartNew()
+
     ''' <summary>
-    ''' Runs every 10 ms. Ktime counts hundredths and rolls into Ttime seconds at 100; after 250
-    ''' ticks Ttime is 2 and Ktime is 50.
+    ''' Runs every 10 ms or later, and reads the time from clock: after 2.5 seconds Ttime is 2 and
+    ''' Ktime is 50.
     ''' </summary>
     Private Sub Timer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer.Tick
-        Ktime = Ktime + 1
-
-        If Ktime = 100 Then
-            Ttime = Ttime + 1
-            Ktime = 0
-        End If
+        Dim ms As Long = clock.ElapsedMilliseconds
+        Ttime = ms \ 1000
+        Ktime = ms \ 10 Mod 100
         ' Keeps the results screen's label current, so it holds the final time whenever that
         ' screen opens.
         directionstroop3_end.gtime.Text = Ttime & "." & Format(Ktime, "00") & "秒"

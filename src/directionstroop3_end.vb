@@ -66,7 +66,11 @@ Public Class directionstroop3_end
         com.Parameters.AddWithValue("?", CStr(d1))
         com.Parameters.AddWithValue("?", CStr(db.red))
         com.Parameters.AddWithValue("?", CStr(db.blue))
-        com.ExecuteNonQuery()
+        Try
+            com.ExecuteNonQuery()
+        Finally
+            cn.Close()
+        End Try
 
     End Sub
 

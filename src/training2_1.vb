@@ -113,16 +113,17 @@ Public Class training2_1
             End If
         Next
     End Sub
+    ' Starts with the screen, as its Timer does.
+    Dim clock As Diagnostics.Stopwatch = Diagnostics.Stopwatch.StartNew()
+
     Private Sub Timer_Tick(sender As Object, e As EventArgs) Handles Timer.Tick
-        db.Ktime += 1
-        ' Ktime counts 10 ms ticks and carries at 100, e.g. Ttime 4, Ktime 99 becomes Ttime 5,
-        ' Ktime 0.
-        If db.Ktime = 100 Then
-            db.Ttime += 1
-            db.Ktime = 0
-        End If
+        ' The 10 ms ticks come late, so the time is read from clock, e.g. 4.99 seconds give Ttime 4,
+        ' Ktime 99.
+        Dim ms As Long = clock.ElapsedMilliseconds
+        db.Ttime = ms \ 1000
+        db.Ktime = ms \ 10 Mod 100
         ' The end form gets seconds with hundredths; this form shows whole seconds.
-        directionstroop1_end.gtime.Text = db.Ttime & "." & db.Ktime & "秒"
+        directionstroop1_end.gtime.Text = db.Ttime & "." & Format(db.Ktime, "00") & "秒"
         gtime.Text = db.Ttime & "秒"
     End Sub
 

@@ -114,21 +114,22 @@ Public Class training3_1
     End Sub
 
 
+    ' Starts with the screen, as its Timer does.
+    Dim clock As Diagnostics.Stopwatch = Diagnostics.Stopwatch.StartNew()
+
     Private Sub Timer_Tick(sender As Object, e As EventArgs) Handles Timer.Tick
-        ' The Timer fires every 10 ms, so Ktime counts hundredths and carries into Ttime at 100.
-        Ktime = Ktime + 1
-        If Ktime = 100 Then
-            Ttime = Ttime + 1
-            Ktime = 0
-        End If
-        ' Ktime is not zero-padded, so 3 seconds and 5 ticks shows as "3.5秒".
-        directionstroop3_end.gtime.Text = Ttime & "." & Ktime & "秒" ' ここに 秒数を代入
+        ' The Timer's 10 ms ticks come late, so Ttime and Ktime (hundredths) are read from clock.
+        Dim ms As Long = clock.ElapsedMilliseconds
+        Ttime = ms \ 1000
+        Ktime = ms \ 10 Mod 100
+        ' Ktime is zero-padded, so 3 seconds and 5 hundredths shows as "3.05秒".
+        directionstroop3_end.gtime.Text = Ttime & "." & Format(Ktime, "00") & "秒" ' ここに 秒数を代入
         gtime.Text = Ttime & "秒" ' ここに 秒数を代入
     End Sub
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
-        ' Every press first adds to red or blue by the arrow's colour; a correct answer to a red
-        ' arrow takes that count back off.
+        ' Every press first adds to red or blue by the arrow's colour; a correct answer takes that
+        ' count back off.
         If (tam(v).Name = colors(0)) Then
             red = red + 1
         Else
@@ -156,7 +157,7 @@ Public Class training3_1
                     If (tam(v).Visible) Then
                         If (tam(v).TabIndex = o + v) Then
                             tam(v).Visible = False
-                            red = red - 1
+                            blue = blue - 1
                             s1 = 0
                             v = v + 1
                         End If
@@ -200,7 +201,7 @@ Public Class training3_1
                     If (tam(v).Visible) Then
                         If (tam(v).TabIndex = o + v) Then
                             tam(v).Visible = False
-                            red = red - 1
+                            blue = blue - 1
                             s1 = 0
                             v = v + 1
                         End If
@@ -243,7 +244,7 @@ Public Class training3_1
                     If (tam(v).Visible) Then
                         If (tam(v).TabIndex = o + v) Then
                             tam(v).Visible = False
-                            red = red - 1
+                            blue = blue - 1
                             s1 = 0
                             v = v + 1
                         End If
@@ -286,7 +287,7 @@ Public Class training3_1
                     If (tam(v).Visible) Then
                         If (tam(v).TabIndex = o + v) Then
                             tam(v).Visible = False
-                            red = red - 1
+                            blue = blue - 1
                             s1 = 0
                             v = v + 1
                         End If

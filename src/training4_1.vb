@@ -133,17 +133,18 @@ Public Class training4_1
         Next
     End Sub
 
+    ' Starts with the screen, as its Timer does.
+    Dim clock As Diagnostics.Stopwatch = Diagnostics.Stopwatch.StartNew()
+
     ''' <summary>
-    ''' The timer ticks every 10 ms, so Ktime counts hundredths up to 99. For example, 12 s and 5
-    ''' ticks gives "12.5秒", because Ktime is not padded.
+    ''' The timer ticks every 10 ms or later, and reads Ktime, hundredths up to 99, from clock. For
+    ''' example, 12 s and 5 hundredths give "12.05秒".
     ''' </summary>
     Private Sub Timer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer.Tick
-        Ktime += 1
-        If Ktime = 100 Then
-            Ttime += 1
-            Ktime = 0
-        End If
-        directionstroop3_end.gtime.Text = Ttime & "." & Ktime & "秒"
+        Dim ms As Long = clock.ElapsedMilliseconds
+        Ttime = ms \ 1000
+        Ktime = ms \ 10 Mod 100
+        directionstroop3_end.gtime.Text = Ttime & "." & Format(Ktime, "00") & "秒"
         gtime.Text = Ttime & "秒"
     End Sub
 
@@ -151,7 +152,7 @@ Public Class training4_1
     ''' ← answers a 赤 ←, a 青 → or a 緑 arrow moving ←.
     ''' </summary>
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        ' This is counted before the checks. Checks ① and ② take it back when the answer is right.
+        ' This is counted before the checks. Checks ① to ③ take it back when the answer is right.
         If tam(v).Name = colors(0) Then
             red += 1
         Else
@@ -196,7 +197,7 @@ Public Class training4_1
                     If tam(v).Visible Then
                         If tam(v).TabIndex = o + v Then
                             tam(v).Visible = False
-                            red -= 1
+                            blue -= 1
                             s1 = 0
                             v += 1
                         End If
@@ -261,7 +262,7 @@ Public Class training4_1
                     If tam(v).Visible Then
                         If tam(v).TabIndex = o + v Then
                             tam(v).Visible = False
-                            red -= 1
+                            blue -= 1
                             s1 = 0
                             v += 1
                         End If
@@ -324,7 +325,7 @@ Public Class training4_1
                     If tam(v).Visible Then
                         If tam(v).TabIndex = o + v Then
                             tam(v).Visible = False
-                            red -= 1
+                            blue -= 1
                             s1 = 0
                             v += 1
                         End If
@@ -386,7 +387,7 @@ Public Class training4_1
                     If tam(v).Visible Then
                         If tam(v).TabIndex = o + v Then
                             tam(v).Visible = False
-                            red -= 1
+                            blue -= 1
                             s1 = 0
                             v += 1
                         End If

@@ -22,6 +22,10 @@ Namespace Global.System.Data.OleDb
             Sqlite = OpenSqlite()
         End Sub
 
+        Public Sub Close()
+            Sqlite.Close()
+        End Sub
+
         ' A backslash in Data Source is read as a path separator; a missing file is an error, as in OLE DB.
         Friend Function OpenSqlite() As SqliteConnection
             Dim parts As New DbConnectionStringBuilder With {.ConnectionString = ConnectionString}
@@ -43,7 +47,7 @@ Namespace Global.System.Data.OleDb
 
         ' Like OLE DB's, Fill opens the connection for itself and closes it again.
         Public Function Fill(dataSet As DataSet, srcTable As String) As Integer
-            Using c = connection.OpenSqlite(), adapter As New SqliteDataAdapter(selectText, c)
+            Using c = connection.OpenSqlite(), adapter As New SqliteDataAdapter(selectText, c), command = adapter.SelectCommand
                 Return adapter.Fill(dataSet, srcTable)
             End Using
         End Function

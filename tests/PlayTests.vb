@@ -84,6 +84,8 @@ Public Class PlayTests
     <InlineData("directionstroop1", "黒↓↑", 0, 0)>
     <InlineData("directionstroop2", "赤↑←,青↓←", 4, 3)>
     <InlineData("directionstroop3", "赤↑←,青↓←,緑←↑", 4, 6)>
+    <InlineData("training3_1", "赤↑←,青↓←", 4, 3)>
+    <InlineData("training4_1", "赤↑←,青↓←,緑←↑", 4, 6)>
     Public Sub ArrowIsAnsweredOnlyByItsColoursRuleOnceMoved(screen As String, rig As String, red As Integer, blue As Integer)
         Dim f = Show(screen)
         Dim all = Arrows(f)
@@ -109,29 +111,46 @@ Public Class PlayTests
         Assert.Equal({red, blue}, {db.red, db.blue})
     End Sub
 
+    ' Lets a screen's Timer run until its time is past a second and within a tenth of a whole
+    ' one, and checks that time against the real time since the screen was opened.
+    Private Shared Function RunPastASecond(screen As String) As Form
+        Dim watch = Diagnostics.Stopwatch.StartNew()
+        Dim f = Show(screen)
+        Do Until db.Ttime >= 1 AndAlso db.Ktime < 10
+            Application.DoEvents()
+            Threading.Thread.Sleep(1)
+            If watch.ElapsedMilliseconds > 5000 Then Throw New TimeoutException(screen & ": the time stood still")
+        Loop
+        Assert.InRange(db.Ttime + db.Ktime / 100, watch.Elapsed.TotalSeconds - 0.3, watch.Elapsed.TotalSeconds)
+        Return f
+    End Function
+
     <Theory>
     <InlineData("colorstroop", "colorstroop_end")>
     <InlineData("directionstroop1", "directionstroop1_end")>
     <InlineData("directionstroop2", "directionstroop2_end")>
     <InlineData("directionstroop3", "directionstroop3_end")>
     Public Sub TimeShowsHundredthsAndAClickOnItEndsTheTest(screen As String, results As String)
-        Dim f = Show(screen)
-        db.Ttime = 12 : db.Ktime = 4
-        Dim timer = f.GetType().GetProperty("Timer", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
-        GetType(Timer).GetMethod("OnTick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(timer, {EventArgs.Empty})
+        Dim f = RunPastASecond(screen)
+        Dim shown = db.Ttime & ".0" & db.Ktime & "秒"
 
         Click(f.Controls("gtime"))
 
-        Assert.Equal("12.05秒", Opened(results).Controls("gtime").Text)
+        Assert.Equal(shown, Opened(results).Controls("gtime").Text)
         Assert.True(f.IsDisposed)
     End Sub
 
+    ' A practice writes its time, too, to the label of a test's results screen, which it does not open.
     <Theory>
-    <InlineData("training2_1", "training2")>
-    <InlineData("training3_1", "training3")>
-    <InlineData("training4_1", "training4")>
-    Public Sub ClickOnTheTimeEndsAPracticeOnItsIntro(practice As String, intro As String)
-        Dim f = Show(practice)
+    <InlineData("training2_1", "training2", "directionstroop1_end")>
+    <InlineData("training3_1", "training3", "directionstroop3_end")>
+    <InlineData("training4_1", "training4", "directionstroop3_end")>
+    Public Sub ClickOnTheTimeEndsAPracticeOnItsIntro(practice As String, intro As String, results As String)
+        Dim f = RunPastASecond(practice)
+        Dim forms = GetType(title).Assembly.GetType("脳トレーニングアプリケーション.My.MyProject").GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
+        Dim resultsForm As Form = CallByName(forms, results, CallType.Get)
+        Assert.Equal(db.Ttime & ".0" & db.Ktime & "秒", resultsForm.Controls("gtime").Text)
+
         Click(f.Controls("gtime"))
         Assert.NotNull(Opened(intro))
         Assert.True(f.IsDisposed)

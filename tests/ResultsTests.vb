@@ -8,11 +8,19 @@ Public Class ResultsTests
     ''' </summary>
     Friend Shared Function Rows(table As String) As DataRowCollection
         Dim data As New DataTable
-        Using c As New SqliteConnection("Data Source=" & IO.Path.Combine(db.FolderName, "srDB.accdb"))
+        Using c As New SqliteConnection("Data Source=" & IO.Path.Combine(db.FolderName, "srDB.accdb")), command As New SqliteCommand("SELECT * FROM " & table, c)
             c.Open()
-            Call New SqliteDataAdapter("SELECT * FROM " & table, c).Fill(data)
+            Call New SqliteDataAdapter(command).Fill(data)
         End Using
         Return data.Rows
+    End Function
+
+    Private Declare Function readlink Lib "libc" (path As String, target As Byte(), size As Long) As Long
+
+    ' How many of the files that this process holds open are srDB.accdb.
+    Private Shared Function OpenDataFiles() As Integer
+        Dim target(4095) As Byte
+        Return IO.Directory.GetFiles("/proc/self/fd").Count(Function(fd) Text.Encoding.UTF8.GetString(target, 0, Math.Max(0, readlink(fd, target, target.Length))).EndsWith("srDB.accdb"))
     End Function
 
     <Theory>
@@ -33,5 +41,6 @@ Public Class ResultsTests
         Assert.Equal({prefix & (saved + 1), "tester", "12.05", "3"}, row.ItemArray.Take(4))
         Assert.InRange(CDate(row(4)), started, Date.Now)
         If row.ItemArray.Length > 5 Then Assert.Equal({"2", "1"}, row.ItemArray.Skip(5))
+        Assert.Equal(0, OpenDataFiles())
     End Sub
 End Class
