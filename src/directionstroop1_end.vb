@@ -11,7 +11,7 @@ Public Class directionstroop1_end
     Dim cnStr As String = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & db.FolderName & "\srDB.accdb"
 
     Dim cstID As String
-    Private Sub colorstroop_end_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub directionstroop1_end_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         ' Label3 is designed at 39.75 points and is reset to 40 here to match the hover fonts.
         Dim Font1 As New Font(Label1.Font.FontFamily, 40, FontStyle.Bold)

@@ -30,7 +30,7 @@ Public Class directionstroop2
     ''' Sets up a borderless 600×300 window at the screen's top-left and builds every arrow parked
     ''' off-screen.
     ''' </summary>
-    Private Sub directionstroop1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub directionstroop2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.ControlBox = False
         Me.FormBorderStyle = FormBorderStyle.None
 

@@ -11,7 +11,7 @@ Public Class directionstroop2_end
     ''' <summary>
     ''' Every load of this form saves one result row.
     ''' </summary>
-    Private Sub colorstroop_end_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub directionstroop2_end_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim fontB As Font = New Font(Label1.Font.FontFamily, 40, FontStyle.Bold)
         Dim fontB2 As Font = New Font(Label3.Font.FontFamily, 40, FontStyle.Bold)
         Dim count As Integer

@@ -37,7 +37,7 @@ Public Class directionstroop3
     ''' </summary>
     Dim vv1 As Integer = 225
     Dim h(3) As Integer
-    Private Sub directionstroop1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub directionstroop3_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.ControlBox = False
         Me.FormBorderStyle = Windows.Forms.FormBorderStyle.None
         Me.Left = 0

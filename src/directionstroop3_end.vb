@@ -10,7 +10,7 @@ Public Class directionstroop3_end
     ''' <summary>
     ''' Runs on every load, so each time this form is shown one result row is inserted.
     ''' </summary>
-    Private Sub colorstroop_end_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub directionstroop3_end_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         'フォントの定義
         Dim myFont As System.Drawing.Font = New System.Drawing.Font(Label1.Font.FontFamily, 40, FontStyle.Bold)
         Dim myFont2 As System.Drawing.Font = New System.Drawing.Font(Label3.Font.FontFamily, 40, FontStyle.Bold)

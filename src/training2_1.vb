@@ -22,7 +22,7 @@ Public Class training2_1
     Dim vv1 As Integer = 225
     Dim h(3) As Integer
 
-    Private Sub directionstroop1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub training2_1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.ControlBox = False
         Me.FormBorderStyle = FormBorderStyle.None
         Me.Left = 0

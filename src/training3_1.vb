@@ -17,7 +17,7 @@ Public Class training3_1
     Dim v4 As Integer = 380
     Dim vv1 As Integer = 300
     Dim h(3) As Integer
-    Private Sub directionstroop1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub training3_1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' A borderless 600 x 300 window at the top-left corner fixes the coordinates the arrow
         ' positions rely on.
         ControlBox = False

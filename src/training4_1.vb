@@ -35,7 +35,7 @@ Public Class training4_1
     '各回答の数を入れておく変数
     Dim h(3) As Integer
 
-    Private Sub directionstroop1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub training4_1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.ControlBox = False
         Me.FormBorderStyle = FormBorderStyle.None
         Me.Left = 0
