@@ -76,7 +76,7 @@ Public Class directionstroop1_end
         ' table's column order.
         cm.CommandText = "INSERT INTO directionstroopdata1 VALUES(?, ?, ?, ?, ?, ?, ?)"
         cm.Parameters.AddWithValue("@p1", cstID & m)
-        cm.Parameters.AddWithValue("@p2", CStr(db.UID))
+        cm.Parameters.AddWithValue("@p2", db.UID)
         ' Holds the two time parts joined by a dot, so 12 and 5 give "12.05".
         cm.Parameters.AddWithValue("@p3", Label99.Text)
         cm.Parameters.AddWithValue("@p4", CStr(db.Gtotal))

@@ -58,7 +58,7 @@ Public Class directionstroop3_end
         ' binds "?" parameters by the order they are added, not by name.
         com.CommandText = "INSERT INTO " & "directionstroopdata3" & " VALUES(?, ?, ?, ?, ?, ?, ?)"
         com.Parameters.AddWithValue("?", cstID & newrecordID)
-        com.Parameters.AddWithValue("?", CStr(db.UID))
+        com.Parameters.AddWithValue("?", db.UID)
         com.Parameters.AddWithValue("?", Label99.Text)
         com.Parameters.AddWithValue("?", CStr(db.Gtotal))
         ' CStr formats the date with the current culture, so the stored text depends on the PC's

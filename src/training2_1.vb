@@ -1,4 +1,3 @@
-Imports System.Threading
 Public Class training2_1
     Dim Ptotal As Integer = 0
     Dim o As Integer = 31
@@ -69,13 +68,13 @@ Public Class training2_1
             tam(i).TabIndex = o + i
             tam(i).Tag = direction(n3)
             tam(i).Font = f
-            If tam(i).Name() = colorNames(0) Then
+            If tam(i).Name = colorNames(0) Then
                 tam(i).ForeColor = Color.Red
-            ElseIf tam(i).Name() = colorNames(1) Then
+            ElseIf tam(i).Name = colorNames(1) Then
                 tam(i).ForeColor = Color.Blue
-            ElseIf tam(i).Name() = colorNames(2) Then
+            ElseIf tam(i).Name = colorNames(2) Then
                 tam(i).ForeColor = Color.Green
-            ElseIf tam(i).Name() = colorNames(3) Then
+            ElseIf tam(i).Name = colorNames(3) Then
                 tam(i).ForeColor = Color.Yellow
             Else
                 tam(i).ForeColor = Color.Black
