@@ -41,7 +41,6 @@ Public Class colorstroop
         Randomize()
         For i = 0 To tam.GetUpperBound(0)
             tam(i) = New Label
-            Dim labelFont As New Font(tam(i).Font.FontFamily, 100, FontStyle.Bold)
             tam(i).AutoSize = True
 
             ' Values are 0 to 3, matching the order of Button1 to Button4.
@@ -58,7 +57,7 @@ Public Class colorstroop
             tam(i).Top = 300
             tam(i).TabIndex = o + i
             tam(i).Tag = n2
-            tam(i).Font = labelFont
+            tam(i).Font = New Font(tam(i).Font.FontFamily, 100, FontStyle.Bold)
             If tam(i).Name = colorNames(0) Then
                 tam(i).ForeColor = Color.OrangeRed
             ElseIf tam(i).Name = colorNames(1) Then

@@ -14,12 +14,10 @@ Public Class colorstroop_end
 
 
     Private Sub colorstroop_end_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
-        Dim statTitlef As New Font(Label1.Font.FontFamily, 40, FontStyle.Bold)
-        Dim statModef As New Font(Label3.Font.FontFamily, 40, FontStyle.Bold)
         Dim sysDate As DateTime = DateTime.Now
 
-        Label1.Font = statTitlef
-        Label3.Font = statModef
+        Label1.Font = New Font(Label1.Font.FontFamily, 40, FontStyle.Bold)
+        Label3.Font = New Font(Label3.Font.FontFamily, 40, FontStyle.Bold)
 
         Me.FormBorderStyle = FormBorderStyle.FixedSingle
         ' Without a control box, the form is left only through the two navigation labels.
@@ -97,15 +95,12 @@ Public Class colorstroop_end
     End Sub
 
     Private Sub Label1_MouseEnter(sender As System.Object, e As System.EventArgs) Handles Label1.MouseEnter
-        Dim statTitlef As New Font(Label1.Font.FontFamily, 40, FontStyle.Italic)
-
-        Label1.Font = statTitlef
+        Label1.Font = New Font(Label1.Font.FontFamily, 40, FontStyle.Italic)
 
     End Sub
 
     Private Sub Label1_MouseLeave(sender As System.Object, e As System.EventArgs) Handles Label1.MouseLeave
-        Dim statTitlef As New Font(Label1.Font.FontFamily, 40, FontStyle.Bold)
-        Label1.Font = statTitlef
+        Label1.Font = New Font(Label1.Font.FontFamily, 40, FontStyle.Bold)
 
     End Sub
 
@@ -116,14 +111,12 @@ Public Class colorstroop_end
     End Sub
 
     Private Sub Label3_MouseEnter(sender As System.Object, e As System.EventArgs) Handles Label3.MouseEnter
-        Dim statModef As New Font(Label3.Font.FontFamily, 40, FontStyle.Italic)
-        Label3.Font = statModef
+        Label3.Font = New Font(Label3.Font.FontFamily, 40, FontStyle.Italic)
 
     End Sub
 
     Private Sub Label3_MouseLeave(sender As System.Object, e As System.EventArgs) Handles Label3.MouseLeave
-        Dim statModef As New Font(Label1.Font.FontFamily, 40, FontStyle.Bold)
-        Label3.Font = statModef
+        Label3.Font = New Font(Label1.Font.FontFamily, 40, FontStyle.Bold)
 
     End Sub
 End Class

@@ -30,22 +30,17 @@ Public Class directionstroop1
 
         Randomize() 'ランダム化
 
-        Dim Pstr As String '問題文を格納
-
         'tam配列を処理してるぜ！
         For i As Integer = 0 To tam.GetUpperBound(0)
             tam(i) = New Label
-            Dim Font1 As New Font(tam(i).Font.FontFamily, 100, FontStyle.Bold)
             tam(i).AutoSize = True
             n1 = Int(Rnd() * 4)
             n2 = Int(Rnd() * 2)
             n3 = Int(Rnd() * 4)
 
-            Pstr = direction(n1)
-
             ' Name is always colors(4), so every arrow falls through to the black branch below.
             tam(i).Name = colors(4)
-            tam(i).Text = Pstr
+            tam(i).Text = direction(n1) '問題文を格納
             tam(i).Height = 200
             tam(i).Width = 200
             tam(i).Left = 185 '画面の中心
@@ -55,7 +50,7 @@ Public Class directionstroop1
             ' drawn arrow from n1. The two can differ, and the buttons are checked only against
             ' Tag.
             tam(i).Tag = direction(n3)
-            tam(i).Font = Font1 'フォントサイズを変更
+            tam(i).Font = New Font(tam(i).Font.FontFamily, 100, FontStyle.Bold) 'フォントサイズを変更
             If tam(i).Name = colors(0) Then
                 tam(i).ForeColor = Color.Red
             ElseIf tam(i).Name = colors(1) Then

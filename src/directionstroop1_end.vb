@@ -13,14 +13,11 @@ Public Class directionstroop1_end
     Dim cstID As String
     Private Sub directionstroop1_end_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
-        ' Label3 is designed at 39.75 points and is reset to 40 here to match the hover fonts.
-        Dim Font1 As New Font(Label1.Font.FontFamily, 40, FontStyle.Bold)
-        Dim Font2 As New Font(Label3.Font.FontFamily, 40, FontStyle.Bold)
-
         Dim ti As DateTime = DateTime.Now
 
-        Label1.Font = Font1
-        Label3.Font = Font2
+        ' Label3 is designed at 39.75 points and is reset to 40 here to match the hover fonts.
+        Label1.Font = New Font(Label1.Font.FontFamily, 40, FontStyle.Bold)
+        Label3.Font = New Font(Label3.Font.FontFamily, 40, FontStyle.Bold)
 
         Me.FormBorderStyle = Windows.Forms.FormBorderStyle.FixedSingle
         Me.ControlBox = False
@@ -101,14 +98,12 @@ Public Class directionstroop1_end
 
     Private Sub Label1_MouseEnter(sender As Object, e As EventArgs) Handles Label1.MouseEnter
 
-        Dim Font1 As New Font(Label1.Font.FontFamily, 40, FontStyle.Italic)
-        Label1.Font = Font1
+        Label1.Font = New Font(Label1.Font.FontFamily, 40, FontStyle.Italic)
     End Sub
 
     Private Sub Label1_MouseLeave(sender As Object, e As EventArgs) Handles Label1.MouseLeave
 
-        Dim Font1 As New Font(Label1.Font.FontFamily, 40, FontStyle.Bold)
-        Label1.Font = Font1
+        Label1.Font = New Font(Label1.Font.FontFamily, 40, FontStyle.Bold)
     End Sub
 
     Private Sub Label3_Click(sender As Object, e As EventArgs) Handles Label3.Click
@@ -119,14 +114,12 @@ Public Class directionstroop1_end
 
     Private Sub Label3_MouseEnter(sender As Object, e As EventArgs) Handles Label3.MouseEnter
 
-        Dim Font2 As New Font(Label3.Font.FontFamily, 40, FontStyle.Italic)
-        Label3.Font = Font2
+        Label3.Font = New Font(Label3.Font.FontFamily, 40, FontStyle.Italic)
     End Sub
 
     Private Sub Label3_MouseLeave(sender As Object, e As EventArgs) Handles Label3.MouseLeave
 
-        Dim Font1 As New Font(Label1.Font.FontFamily, 40, FontStyle.Bold)
-        Label3.Font = Font1
+        Label3.Font = New Font(Label1.Font.FontFamily, 40, FontStyle.Bold)
     End Sub
 
     Private Sub Label4_Click(sender As Object, e As EventArgs) Handles Label4.Click

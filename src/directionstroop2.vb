@@ -55,7 +55,6 @@ Public Class directionstroop2
 
         For i = 0 To tam.GetUpperBound(0)
             tam(i) = New Label
-            Dim strongStyle As New Font(tam(i).Font.FontFamily, 100, FontStyle.Bold)
             tam(i).AutoSize = True
 
             n1 = Int(Rnd() * 4)
@@ -72,7 +71,7 @@ Public Class directionstroop2
             tam(i).Top = vv1
             tam(i).TabIndex = o + i
             tam(i).Tag = direction(n3)
-            tam(i).Font = strongStyle
+            tam(i).Font = New Font(tam(i).Font.FontFamily, 100, FontStyle.Bold)
 
             If tam(i).Name = colors(0) Then
                 tam(i).ForeColor = Color.Red

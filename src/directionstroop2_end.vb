@@ -12,16 +12,14 @@ Public Class directionstroop2_end
     ''' Every load of this form saves one result row.
     ''' </summary>
     Private Sub directionstroop2_end_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim fontB As Font = New Font(Label1.Font.FontFamily, 40, FontStyle.Bold)
-        Dim fontB2 As Font = New Font(Label3.Font.FontFamily, 40, FontStyle.Bold)
         Dim count As Integer
         Dim lc As Integer
         Dim nc As Integer
         Dim nowTime As DateTime = DateTime.Now    '時間を状態する
         Dim rec As DataRow
         ' Starts both links in the bold state that MouseLeave restores.
-        Label1.Font = fontB
-        Label3.Font = fontB2
+        Label1.Font = New Font(Label1.Font.FontFamily, 40, FontStyle.Bold)
+        Label3.Font = New Font(Label3.Font.FontFamily, 40, FontStyle.Bold)
         Me.FormBorderStyle = Windows.Forms.FormBorderStyle.FixedSingle     'フォームサイズ変更不可
         Me.ControlBox = False    'フォーム右上のコントロールボックスを非表示
         Me.Left = 0
@@ -70,24 +68,20 @@ Public Class directionstroop2_end
         Me.Close()
     End Sub
     Private Sub Label1_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Label1.MouseEnter
-        Dim fontI As Font = New Font(Label1.Font.FontFamily, 40, FontStyle.Italic)
-        Label1.Font = fontI
+        Label1.Font = New Font(Label1.Font.FontFamily, 40, FontStyle.Italic)
     End Sub
     Private Sub Label1_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Label1.MouseLeave
-        Dim fontB As Font = New Font(Label1.Font.FontFamily, 40, FontStyle.Bold)
-        Label1.Font = fontB
+        Label1.Font = New Font(Label1.Font.FontFamily, 40, FontStyle.Bold)
     End Sub
     Private Sub Label3_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Label3.Click
         modeselect.Show()
         Me.Close()
     End Sub
     Private Sub Label3_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Label3.MouseEnter
-        Dim fontI As Font = New Font(Label3.Font.FontFamily, 40, FontStyle.Italic)
-        Label3.Font = fontI
+        Label3.Font = New Font(Label3.Font.FontFamily, 40, FontStyle.Italic)
     End Sub
     Private Sub Label3_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Label3.MouseLeave
-        Dim fontB As Font = New Font(Label1.Font.FontFamily, 40, FontStyle.Bold)
-        Label3.Font = fontB
+        Label3.Font = New Font(Label1.Font.FontFamily, 40, FontStyle.Bold)
     End Sub
     Private Sub Label4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label4.Click
 

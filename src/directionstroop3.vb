@@ -73,7 +73,6 @@ Public Class directionstroop3
         For i = 0 To tam.GetUpperBound(0)
             tam(i) = New Label()
 
-            Dim new_font As New Font(tam(i).Font.FontFamily, 100, FontStyle.Bold)
             tam(i).AutoSize = True
             ' n1 picks the drawn arrow and n2 the colour name (0 to 2 only, since Rnd() is below
             ' 1). n3 picks the movement direction, independent of n1.
@@ -90,7 +89,7 @@ Public Class directionstroop3
             tam(i).TabIndex = o + i
             ' Tag holds the movement direction, which is the answer for 緑 labels.
             tam(i).Tag = direction(n3)
-            tam(i).Font = new_font
+            tam(i).Font = New Font(tam(i).Font.FontFamily, 100, FontStyle.Bold)
 
             If tam(i).Name = colorNames(0) Then
                 tam(i).ForeColor = Color.Red

@@ -11,12 +11,10 @@ Public Class directionstroop3_end
     ''' Runs on every load, so each time this form is shown one result row is inserted.
     ''' </summary>
     Private Sub directionstroop3_end_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        'フォントの定義
-        Dim myFont As System.Drawing.Font = New System.Drawing.Font(Label1.Font.FontFamily, 40, FontStyle.Bold)
-        Dim myFont2 As System.Drawing.Font = New System.Drawing.Font(Label3.Font.FontFamily, 40, FontStyle.Bold)
         Dim d1 As DateTime = DateTime.Now
-        Label1.Font = myFont
-        Label3.Font = myFont2
+        'フォントの定義
+        Label1.Font = New System.Drawing.Font(Label1.Font.FontFamily, 40, FontStyle.Bold)
+        Label3.Font = New System.Drawing.Font(Label3.Font.FontFamily, 40, FontStyle.Bold)
         ' Without a border menu or close button, the two labels are the only way to leave.
         Me.FormBorderStyle = Windows.Forms.FormBorderStyle.FixedSingle
         Me.ControlBox = False
@@ -80,25 +78,21 @@ Public Class directionstroop3_end
         Me.Close()
     End Sub
     Private Sub Label1_MouseEnter(sender As Object, e As EventArgs) Handles Label1.MouseEnter
-        Dim myFont As System.Drawing.Font = New System.Drawing.Font(Label1.Font.FontFamily, 40, FontStyle.Italic)
-        Label1.Font = myFont
+        Label1.Font = New System.Drawing.Font(Label1.Font.FontFamily, 40, FontStyle.Italic)
     End Sub
     Private Sub Label1_MouseLeave(sender As Object, e As EventArgs) Handles Label1.MouseLeave
-        Dim myFont As System.Drawing.Font = New System.Drawing.Font(Label1.Font.FontFamily, 40, FontStyle.Bold)
-        Label1.Font = myFont
+        Label1.Font = New System.Drawing.Font(Label1.Font.FontFamily, 40, FontStyle.Bold)
     End Sub
     Private Sub Label3_Click(sender As Object, e As EventArgs) Handles Label3.Click
         modeselect.Show()
         Me.Close()
     End Sub
     Private Sub Label3_MouseEnter(sender As Object, e As EventArgs) Handles Label3.MouseEnter
-        Dim myFont2 As System.Drawing.Font = New System.Drawing.Font(Label3.Font.FontFamily, 40, FontStyle.Italic)
-        Label3.Font = myFont2
+        Label3.Font = New System.Drawing.Font(Label3.Font.FontFamily, 40, FontStyle.Italic)
     End Sub
 
     Private Sub Label3_MouseLeave(sender As Object, e As EventArgs) Handles Label3.MouseLeave
-        Dim myFont As System.Drawing.Font = New System.Drawing.Font(Label1.Font.FontFamily, 40, FontStyle.Bold)
-        Label3.Font = myFont
+        Label3.Font = New System.Drawing.Font(Label1.Font.FontFamily, 40, FontStyle.Bold)
     End Sub
     Private Sub Label4_Click(sender As Object, e As EventArgs) Handles Label4.Click
 

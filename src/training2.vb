@@ -5,10 +5,9 @@ Public Class training2
         ' Font object, which works because the hover handlers assign new fonts rather than
         ' changing this one.
         Dim labelfont As Font = New Font(Label2.Font.FontFamily, 40, FontStyle.Bold)
-        Dim labelfont2 As Font = New Font(Label3.Font.FontFamily, 40, FontStyle.Bold)
 
         Label2.Font = labelfont
-        Label3.Font = labelfont2
+        Label3.Font = New Font(Label3.Font.FontFamily, 40, FontStyle.Bold)
         Label4.Font = labelfont
 
         ' With no control box the window cannot be closed from the title bar, so the three labels
@@ -34,13 +33,11 @@ Public Class training2
     ''' restores bold.
     ''' </summary>
     Private Sub Label2_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label2.MouseEnter
-        Dim labelfont As Font = New Font(Label1.Font.FontFamily, 40, FontStyle.Italic)
-        Label2.Font = labelfont
+        Label2.Font = New Font(Label1.Font.FontFamily, 40, FontStyle.Italic)
     End Sub
 
     Private Sub Label2_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label2.MouseLeave
-        Dim labelfont As Font = New Font(Label2.Font.FontFamily, 40, FontStyle.Bold)
-        Label2.Font = labelfont
+        Label2.Font = New Font(Label2.Font.FontFamily, 40, FontStyle.Bold)
     End Sub
 
     Private Sub Label3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label3.Click
@@ -49,13 +46,11 @@ Public Class training2
     End Sub
 
     Private Sub Label3_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label3.MouseEnter
-        Dim labelfont As Font = New Font(Label1.Font.FontFamily, 40, FontStyle.Italic)
-        Label3.Font = labelfont
+        Label3.Font = New Font(Label1.Font.FontFamily, 40, FontStyle.Italic)
     End Sub
 
     Private Sub Label3_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label3.MouseLeave
-        Dim labelfont As Font = New Font(Label3.Font.FontFamily, 40, FontStyle.Bold)
-        Label3.Font = labelfont
+        Label3.Font = New Font(Label3.Font.FontFamily, 40, FontStyle.Bold)
     End Sub
 
     Private Sub Label1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label1.Click
@@ -68,13 +63,10 @@ Public Class training2
     End Sub
 
     Private Sub Label4_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Label4.MouseEnter
-        Dim labelfont As Font = New Font(Label3.Font.FontFamily, 40, FontStyle.Italic)
-        Label4.Font = labelfont
+        Label4.Font = New Font(Label3.Font.FontFamily, 40, FontStyle.Italic)
     End Sub
 
     Private Sub Label4_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Label4.MouseLeave
-        Dim labelfont As Font = New Font(Label1.Font.FontFamily, 40, FontStyle.Bold)
-
-        Label4.Font = labelfont
+        Label4.Font = New Font(Label1.Font.FontFamily, 40, FontStyle.Bold)
     End Sub
 End Class

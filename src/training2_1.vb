@@ -51,7 +51,6 @@ Public Class training2_1
 
         For i = 0 To tam.GetUpperBound(0)
             tam(i) = New Label
-            Dim f As New Font(tam(i).Font.FontFamily, 100.0F, FontStyle.Bold)
             tam(i).AutoSize = True
             n1 = Int(Rnd() * 4)
             n2 = Int(Rnd() * 2)
@@ -67,7 +66,7 @@ Public Class training2_1
             ' TabIndex holds o + i so the buttons can check it against o + v.
             tam(i).TabIndex = o + i
             tam(i).Tag = direction(n3)
-            tam(i).Font = f
+            tam(i).Font = New Font(tam(i).Font.FontFamily, 100.0F, FontStyle.Bold)
             If tam(i).Name = colorNames(0) Then
                 tam(i).ForeColor = Color.Red
             ElseIf tam(i).Name = colorNames(1) Then

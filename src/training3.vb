@@ -3,11 +3,10 @@ Public Class training3
     Private Sub training3_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Raises the designer's 36pt to 40pt, the size the hover handlers also use, so only the
         ' style changes when the pointer enters or leaves.
-        Dim l2 As New Font(Label2.Font.FontFamily, 40, FontStyle.Bold)
-        Dim l3 As New Font(Label3.Font.FontFamily, 40, FontStyle.Bold)
-        Label2.Font = l2
-        Label3.Font = l3
-        Label4.Font = l3
+        Dim labelfont As New Font(Label3.Font.FontFamily, 40, FontStyle.Bold)
+        Label2.Font = New Font(Label2.Font.FontFamily, 40, FontStyle.Bold)
+        Label3.Font = labelfont
+        Label4.Font = labelfont
         Me.FormBorderStyle = Windows.Forms.FormBorderStyle.FixedSingle
         ' With no control box, the three labels are the only way to leave this screen.
         Me.ControlBox = False
@@ -28,14 +27,12 @@ Public Class training3
     Private Sub Label2_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label2.MouseEnter
         ' Label1 has the same font family as the button labels, so this only switches Bold to
         ' Italic.
-        Dim lf As New Font(Label1.Font.FontFamily, 40, FontStyle.Italic)
-        Label2.Font = lf
+        Label2.Font = New Font(Label1.Font.FontFamily, 40, FontStyle.Italic)
     End Sub
 
 
     Private Sub Label2_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label2.MouseLeave
-        Dim fb As New Font(Label2.Font.FontFamily, 40, FontStyle.Bold)
-        Label2.Font = fb
+        Label2.Font = New Font(Label2.Font.FontFamily, 40, FontStyle.Bold)
     End Sub
 
     Private Sub Label3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label3.Click
@@ -45,14 +42,12 @@ Public Class training3
     End Sub
 
     Private Sub Label3_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label3.MouseEnter
-        Dim lf As New Font(Label1.Font.FontFamily, 40, FontStyle.Italic)
-        Label3.Font = lf
+        Label3.Font = New Font(Label1.Font.FontFamily, 40, FontStyle.Italic)
 
     End Sub
 
     Private Sub Label3_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label3.MouseLeave
-        Dim fb As New Font(Label3.Font.FontFamily, 40, FontStyle.Bold)
-        Label3.Font = fb
+        Label3.Font = New Font(Label3.Font.FontFamily, 40, FontStyle.Bold)
     End Sub
 
     Private Sub Label1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label1.Click
@@ -65,12 +60,10 @@ Public Class training3
     End Sub
 
     Private Sub Label4_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label4.MouseEnter
-        Dim lf As New Font(Label1.Font.FontFamily, 40, FontStyle.Italic)
-        Label4.Font = lf
+        Label4.Font = New Font(Label1.Font.FontFamily, 40, FontStyle.Italic)
     End Sub
 
     Private Sub Label4_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label4.MouseLeave
-        Dim fb As New Font(Label3.Font.FontFamily, 40, FontStyle.Bold)
-        Label4.Font = fb
+        Label4.Font = New Font(Label3.Font.FontFamily, 40, FontStyle.Bold)
     End Sub
 End Class

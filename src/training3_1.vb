@@ -43,11 +43,9 @@ Public Class training3_1
 
         Randomize() '乱数の初期化
 
-        Dim f As Font
         For i = 0 To tam.GetUpperBound(0)
 
             tam(i) = New Label()
-            f = New Font(tam(i).Font.FontFamily, 100, FontStyle.Bold)
             tam(i).AutoSize = True
             ' Int(Rnd() * 4) gives 0 to 3, one index per arrow.
             n1 = Int(Rnd() * direction.Length) '乱数の設定(方向)'
@@ -67,7 +65,7 @@ Public Class training3_1
             ' only when tam(v).TabIndex = o + v.
             tam(i).TabIndex = o + i
             tam(i).Tag = direction(n3)
-            tam(i).Font = f
+            tam(i).Font = New Font(tam(i).Font.FontFamily, 100, FontStyle.Bold)
 
             If (tam(i).Name = colors(0)) Then
                 tam(i).ForeColor = Color.Red

@@ -62,11 +62,9 @@ Public Class training4_1
         p.Left = 175
         p.Top = vv1
         Me.Controls.Add(p)
-        Dim ff As Font
         Randomize()
         For i = 0 To UBound(tam)
             tam(i) = New Label()
-            ff = New Font(tam(i).Font.FontFamily, 100, FontStyle.Bold)
             tam(i).AutoSize = True
             n1 = Int(Rnd() * 4)
             ' Only 0 to 2 are drawn, so 黄 and 黒 never occur.
@@ -85,7 +83,7 @@ Public Class training4_1
             ' The movement direction is drawn independently of the shown arrow, so it can differ
             ' from it.
             tam(i).Tag = direction(n3)
-            tam(i).Font = ff
+            tam(i).Font = New Font(tam(i).Font.FontFamily, 100, FontStyle.Bold)
             If tam(i).Name = colors(0) Then
                 tam(i).ForeColor = Color.Red
             ElseIf tam(i).Name = colors(1) Then
