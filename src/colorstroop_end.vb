@@ -28,7 +28,7 @@ Public Class colorstroop_end
         Me.BackColor = Color.White
 
         Dim dSet As DataSet, scnt As Integer
-        Dim strTask As String, dRW As DataRow, rCnt As Integer, setNum As Integer
+        Dim strTask As String, rCnt As Integer
         cstID = "cstID"
 
         ' This hidden label builds the stored time from two integers joined by a dot: Ttime 12 and
@@ -51,11 +51,6 @@ Public Class colorstroop_end
         da.Fill(dSet, "tblUsers")
 
         scnt = dSet.Tables("tblUsers").Rows.Count()
-        setNum = 0
-        'データセットのレコード件数分繰り返す
-        For Each dRW In dSet.Tables("tblUsers").Rows
-            setNum = setNum + 1
-        Next
         'DBの最終列を取得
         rCnt = scnt + 1
 

@@ -51,13 +51,6 @@ Public Class directionstroop1_end
         Dim count As Integer = ds.Tables("tblUsers").Rows.Count
 
 
-        Dim DR As DataRow
-        Dim rowcount As Integer = 0
-        For Each DR In ds.Tables("tblUsers").Rows
-            rowcount = rowcount + 1
-
-        Next
-
         ' The row count plus one numbers the new record, so five existing rows give the ID
         ' "cst1ID6".
         Dim m = count + 1

@@ -13,10 +13,8 @@ Public Class directionstroop2_end
     ''' </summary>
     Private Sub directionstroop2_end_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim count As Integer
-        Dim lc As Integer
         Dim nc As Integer
         Dim nowTime As DateTime = DateTime.Now    '時間を状態する
-        Dim rec As DataRow
         ' Starts both links in the bold state that MouseLeave restores.
         Label1.Font = New Font(Label1.Font.FontFamily, 40, FontStyle.Bold)
         Label3.Font = New Font(Label3.Font.FontFamily, 40, FontStyle.Bold)
@@ -35,10 +33,6 @@ Public Class directionstroop2_end
         da = New OleDbDataAdapter(sql, cn)
         da.Fill(ds, "tblUsers")
         count = ds.Tables("tblUsers").Rows.Count
-        lc = 0
-        For Each rec In ds.Tables("tblUsers").Rows
-            lc += 1
-        Next rec
         ' The new row ID is the row count plus one, so with 5 rows saved this row gets "cst2ID6".
         ' IDs stay distinct only while rows are only ever added.
         nc = count + 1

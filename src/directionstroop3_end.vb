@@ -35,12 +35,6 @@ Public Class directionstroop3_end
 
         Dim RecordID As Integer = ds.Tables("tblUsers").Rows.Count
 
-        Dim dr As DataRow
-        Dim i As Integer = 0
-        For Each dr In ds.Tables("tblUsers").Rows
-            i += 1
-        Next
-
         ' The new ID is the row count plus one, e.g. 5 existing rows give "cst3ID6"; it stays
         ' unique only while rows are never deleted.
         Dim newrecordID As Integer = RecordID + 1
