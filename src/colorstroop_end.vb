@@ -27,8 +27,8 @@ Public Class colorstroop_end
         Me.Top = 0
         Me.BackColor = Color.White
 
-        Dim dSet As DataSet, scnt As Integer
-        Dim strTask As String, rCnt As Integer
+        Dim dSet As DataSet, count As Integer
+        Dim strTask As String, newrecordID As Integer
         cstID = "cstID"
 
         ' This hidden label builds the stored time from two integers joined by a dot: Ttime 12 and
@@ -50,9 +50,9 @@ Public Class colorstroop_end
         da = New OleDbDataAdapter(strTask, cn)
         da.Fill(dSet, "tblUsers")
 
-        scnt = dSet.Tables("tblUsers").Rows.Count()
+        count = dSet.Tables("tblUsers").Rows.Count()
         'DBの最終列を取得
-        rCnt = scnt + 1
+        newrecordID = count + 1
 
         Dim cmd As OleDbCommand
         'オブジェクトを作成する
@@ -67,7 +67,7 @@ Public Class colorstroop_end
         cmd.CommandText = "INSERT INTO colorstroopdata VALUES(?,?,?,?,?)"
         ' OleDb binds ? placeholders by position, so these five must follow the table's column
         ' order. The ID is "cstID" plus the row count plus one: 7 rows give "cstID8".
-        cmd.Parameters.AddWithValue("@p1", cstID & rCnt)
+        cmd.Parameters.AddWithValue("@p1", cstID & newrecordID)
         cmd.Parameters.AddWithValue("@p2", If(db.UID, String.Empty))
         cmd.Parameters.AddWithValue("@p3", Label99.Text)
         cmd.Parameters.AddWithValue("@p4", CStr(db.Gtotal))

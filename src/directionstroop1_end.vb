@@ -53,7 +53,7 @@ Public Class directionstroop1_end
 
         ' The row count plus one numbers the new record, so five existing rows give the ID
         ' "cst1ID6".
-        Dim m = count + 1
+        Dim newrecordID = count + 1
 
         Dim cm As OleDbCommand = New OleDbCommand
 
@@ -65,7 +65,7 @@ Public Class directionstroop1_end
         ' OLE DB binds "?" markers by position, not by name, so the seven values must stay in the
         ' table's column order.
         cm.CommandText = "INSERT INTO directionstroopdata1 VALUES(?, ?, ?, ?, ?, ?, ?)"
-        cm.Parameters.AddWithValue("@p1", cstID & m)
+        cm.Parameters.AddWithValue("@p1", cstID & newrecordID)
         cm.Parameters.AddWithValue("@p2", db.UID)
         ' Holds the two time parts joined by a dot, so 12 and 5 give "12.05".
         cm.Parameters.AddWithValue("@p3", Label99.Text)

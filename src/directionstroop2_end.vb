@@ -13,7 +13,7 @@ Public Class directionstroop2_end
     ''' </summary>
     Private Sub directionstroop2_end_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim count As Integer
-        Dim nc As Integer
+        Dim newrecordID As Integer
         Dim nowTime As DateTime = DateTime.Now    '時間を状態する
         ' Starts both links in the bold state that MouseLeave restores.
         Label1.Font = New Font(Label1.Font.FontFamily, 40, FontStyle.Bold)
@@ -35,7 +35,7 @@ Public Class directionstroop2_end
         count = ds.Tables("tblUsers").Rows.Count
         ' The new row ID is the row count plus one, so with 5 rows saved this row gets "cst2ID6".
         ' IDs stay distinct only while rows are only ever added.
-        nc = count + 1
+        newrecordID = count + 1
         Dim oc As New OleDbCommand
         cn = New OleDbConnection(cnStr)
         cn.Open()
@@ -43,7 +43,7 @@ Public Class directionstroop2_end
         ' OLE DB binds ? placeholders by position and ignores the parameter names, so the seven
         ' Add calls must follow the table's column order.
         oc.CommandText = "INSERT INTO directionstroopdata2 VALUES(?,?,?,?,?,?,?)"
-        oc.Parameters.AddWithValue("@p1", cstID & nc)
+        oc.Parameters.AddWithValue("@p1", cstID & newrecordID)
         oc.Parameters.AddWithValue("@p2", UID)
         oc.Parameters.AddWithValue("@p3", Label99.Text)
         oc.Parameters.AddWithValue("@p4", CStr(Gtotal))

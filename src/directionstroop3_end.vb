@@ -33,11 +33,11 @@ Public Class directionstroop3_end
         da = New OleDbDataAdapter(sSql, cn)
         da.Fill(ds, "tblUsers")
 
-        Dim RecordID As Integer = ds.Tables("tblUsers").Rows.Count
+        Dim count As Integer = ds.Tables("tblUsers").Rows.Count
 
         ' The new ID is the row count plus one, e.g. 5 existing rows give "cst3ID6"; it stays
         ' unique only while rows are never deleted.
-        Dim newrecordID As Integer = RecordID + 1
+        Dim newrecordID As Integer = count + 1
 
         ''DB書き込み機能
         Dim com As New OleDbCommand
